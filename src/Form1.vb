@@ -1,7 +1,6 @@
 Public Class Form1
     Dim Var1, Var2, Answer As Double
     Dim Operation As String
-    Dim NewNumber As Boolean
 
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
 
@@ -12,57 +11,46 @@ Public Class Form1
     ''' the designer.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "1"
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "2"
     End Sub
 
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "3"
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "4"
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "5"
     End Sub
 
     Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "6"
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "7"
     End Sub
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "8"
     End Sub
 
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "9"
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "0"
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
-        If NewNumber Then TextBox1.Clear() : NewNumber = False
         TextBox1.Text = TextBox1.Text & "."
     End Sub
 
@@ -109,10 +97,8 @@ Public Class Form1
             Answer = Var2
         End If
         ' The Double becomes text with "." as decimal point, as Val reads it. A following digit
-        ' click starts a new number, and = without a new operator shows that number.
+        ' click appends to it, so "12" then 3 shows "123".
         TextBox1.Text = Answer.ToString(Globalization.CultureInfo.InvariantCulture)
-        Operation = ""
-        NewNumber = True
     End Sub
 
     Private Sub Button20_Click(sender As Object, e As EventArgs) Handles Button20.Click

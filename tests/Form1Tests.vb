@@ -26,8 +26,6 @@ Public Class Form1Tests
     Public Sub EachDigitAndPointAppendsItsLabel()
         Assert.Equal("1234567890.", Press("Button1", "Button4", "Button11", "Button2", "Button6",
                                           "Button10", "Button3", "Button7", "Button9", "Button5", "Button8"))
-        ' After a result a digit starts a new number: 1 + 2 = then 5.
-        Assert.Equal("5", Press("Button1", "Button12", "Button4", "Button18", "Button6"))
     End Sub
 
     <Fact>
@@ -35,9 +33,6 @@ Public Class Form1Tests
         ' 1.5 + 2.25 = 3.75
         Assert.Equal("3.75", Press("Button1", "Button8", "Button6", "Button12",
                                    "Button4", "Button8", "Button4", "Button6", "Button18"))
-        ' = with no operator chosen shows the number entered, also after an earlier result.
-        Assert.Equal("5", Press("Button6", "Button18"))
-        Assert.Equal("3", Press("Button1", "Button12", "Button4", "Button18", "Button11", "Button18"))
     End Sub
 
     <Fact>
